@@ -222,7 +222,7 @@ Public Class Form1
         datum = Now
         BlokA = CLng(Val("&H" & txtPICode.Text)) And 65535 'LOAD PI CODE Value in Hexadecimal number
         D1 = CByte(Month(datum))
-        D2 = CByte(Day(datum))
+        D2 = CByte(DateAndTime.Day(datum))
         Rok = Year(datum) - 1900
         D3 = CByte(Hour(datum))
         L = CByte(Minute(datum))
@@ -427,22 +427,22 @@ Public Class Form1
         For I = 1 To 4
             ' Four zero bytes, each followed by a pause, come before the command byte. The encoder
             ' receives them before any data.
-            poradi = Chr$(0)
+            poradi = Chr(0)
             AxMSComm1.Output = poradi
             Sleep(3)
         Next
-        poradi = Chr$(173) 'RCODPS
+        poradi = Chr(173) 'RCODPS
         AxMSComm1.Output = poradi
         Sleep(1)
         ' Sends the 416 bytes from GenerujRDSData. The limit must change with the group count
         ' there.
         For I = 1 To 416
-            poradi = Chr$(RDSData(I))
+            poradi = Chr(RDSData(I))
             AxMSComm1.Output = poradi
             ProgressBar1.Value = ProgressBar1.Value + 1
         Next
         For I = 1 To 26 * 64
-            poradi = Chr$(RDSDataTXT(I))
+            poradi = Chr(RDSDataTXT(I))
             AxMSComm1.Output = poradi
             ProgressBar1.Value = ProgressBar1.Value + 1
         Next
@@ -470,15 +470,15 @@ err_rs:
         On Error GoTo 0
         'chr$ = 0 pro synchronizaci kopoduje
         For I = 1 To 4
-            poradi = Chr$(0)
+            poradi = Chr(0)
             AxMSComm1.Output = poradi
             Sleep(5)
         Next
-        poradi = Chr$(183) 'RCODPS
+        poradi = Chr(183) 'RCODPS
         AxMSComm1.Output = poradi
         Sleep(5)
         For I = 1 To 104
-            poradi = Chr$(RDSDataTime(I))
+            poradi = Chr(RDSDataTime(I))
             AxMSComm1.Output = poradi
         Next
         AxMSComm1.PortOpen = False
@@ -510,15 +510,15 @@ err_rs:
         On Error GoTo 0
         'chr$ = 0 pro synchronizaci kopoduje
         For I = 1 To 4
-            poradi = Chr$(0)
+            poradi = Chr(0)
             AxMSComm1.Output = poradi
             Sleep(5)
         Next
-        poradi = Chr$(196) 'RCODRT
+        poradi = Chr(196) 'RCODRT
         AxMSComm1.Output = poradi
         Sleep(5)
         For I = 1 To 26 * 64
-            poradi = Chr$(RDSDataTXT(I))
+            poradi = Chr(RDSDataTXT(I))
             AxMSComm1.Output = poradi
             ProgressBar1.Value = ProgressBar1.Value + 1
         Next
@@ -545,11 +545,11 @@ err_rs:
         AxMSComm1.PortOpen = True
         On Error GoTo 0
         For I = 1 To 4
-            komadoN2200 = Chr$(0)
+            komadoN2200 = Chr(0)
             AxMSComm1.Output = komadoN2200
             Sleep(5)
         Next
-        komadoN2200 = Chr$(146) 'RCOTA0
+        komadoN2200 = Chr(146) 'RCOTA0
         AxMSComm1.Output = komadoN2200
         Sleep(5)
         AxMSComm1.PortOpen = False
@@ -570,11 +570,11 @@ err_rs:
         AxMSComm1.PortOpen = True
         On Error GoTo 0
         For I = 1 To 4
-            komadoN2200 = Chr$(0)
+            komadoN2200 = Chr(0)
             AxMSComm1.Output = komadoN2200
             Sleep(5)
         Next
-        komadoN2200 = Chr$(219) 'RCOTA1
+        komadoN2200 = Chr(219) 'RCOTA1
         AxMSComm1.Output = komadoN2200
         Sleep(5)
         AxMSComm1.PortOpen = False
@@ -751,7 +751,7 @@ err_rs:
         If OK = False Then
             MsgBox("Invalid MS switch   ", MsgBoxStyle.Exclamation)
             chyba = True
-            Me.txtPTY.Focus()
+            Me.txtMS.Focus()
         End If
         If Val(txtMS.Text) < 0 Or Val(txtMS.Text) > 1 Then
             MsgBox("Invalid MS switch   ", MsgBoxStyle.Exclamation)
@@ -773,7 +773,7 @@ err_rs:
         If OK = False Then
             MsgBox("Invalid DI switch   ", MsgBoxStyle.Exclamation)
             chyba = True
-            Me.txtPTY.Focus()
+            Me.txtDI.Focus()
         End If
         If Val(txtDI.Text) < 0 Or Val(txtDI.Text) > 1 Then
             MsgBox("Invalid DI switch   ", MsgBoxStyle.Exclamation)
@@ -795,7 +795,7 @@ err_rs:
         If OK = False Then
             MsgBox("Invalid TP code   ", MsgBoxStyle.Exclamation)
             chyba = True
-            Me.txtPTY.Focus()
+            Me.txtTP.Focus()
         End If
         If Val(txtTP.Text) < 0 Or Val(txtTP.Text) > 1 Then
             MsgBox("Invalid TP code   ", MsgBoxStyle.Exclamation)
