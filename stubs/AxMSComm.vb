@@ -11,10 +11,7 @@ Public Class AxMSComm
     Public Settings As String
     Private port As FileStream
 
-    Public Property PortOpen() As Boolean
-        Get
-            Return Not port Is Nothing
-        End Get
+    Public WriteOnly Property PortOpen() As Boolean
         Set(ByVal Value As Boolean)
             If Value Then
                 Dim name As String = "COM" & CommPort

@@ -74,15 +74,10 @@ Public Class SendTests
     <Fact>
     Public Sub PortNumberDialogChoosesThePortThatSendOpens()
         Using f = Start(), enc As New Encoder("COM2")
-            Dim choose = Sub(button As String)
-                             Answering(Sub() f.mnuPortNum.PerformClick(), Sub(d)
-                                                                              CType(d, frmDialogBoxPort).optCOM2.Checked = True
-                                                                              CType(IIf(button = "OK", d.AcceptButton, d.CancelButton), IButtonControl).PerformClick()
-                                                                          End Sub)
-                         End Sub
-            choose("Cancel")
+            Dim chooseCOM2 As Action(Of Form) = Sub(d) CType(d, frmDialogBoxPort).optCOM2.Checked = True
+            Pick(f.mnuPortNum, chooseCOM2, False)
             Assert.Equal(1, Form1.PortNo)
-            choose("OK")
+            Pick(f.mnuPortNum, chooseCOM2, True)
             Assert.Equal(2, Form1.PortNo)
             f.cmdSendEnc.PerformClick()
             Assert.Equal(2085, enc.Received(2085).Length)
@@ -92,15 +87,10 @@ Public Class SendTests
     <Fact>
     Public Sub UsbPortDialogSetsThePortTyped()
         Using f = Start()
-            Dim type = Sub(button As String)
-                           Answering(Sub() f.mnuUSBNum.PerformClick(), Sub(d)
-                                                                           CType(d, frmPortCustom).nudPort.Value = 3
-                                                                           CType(IIf(button = "OK", d.AcceptButton, d.CancelButton), IButtonControl).PerformClick()
-                                                                       End Sub)
-                       End Sub
-            type("Cancel")
+            Dim type3 As Action(Of Form) = Sub(d) CType(d, frmPortCustom).nudPort.Value = 3
+            Pick(f.mnuUSBNum, type3, False)
             Assert.Equal(1, Form1.PortNo)
-            type("OK")
+            Pick(f.mnuUSBNum, type3, True)
             Assert.Equal(3, Form1.PortNo)
         End Using
     End Sub

@@ -34,6 +34,14 @@ Public Module UI
         Return texts
     End Function
 
+    ' Opens a dialog from its menu item, lets change set it, then presses OK or Cancel
+    Public Sub Pick(ByVal item As MenuItem, ByVal change As Action(Of Form), ByVal ok As Boolean)
+        Answering(Sub() item.PerformClick(), Sub(d)
+                                                 change(d)
+                                                 If ok Then d.AcceptButton.PerformClick() Else d.CancelButton.PerformClick()
+                                             End Sub)
+    End Sub
+
     ' The 26-bit blocks that one bit of each byte carries, most significant bit first
     Public Function Blocks(ByVal data As IEnumerable(Of Byte), ByVal bit As Integer) As Long()
         Dim bytes() As Byte = data.ToArray()
