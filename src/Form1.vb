@@ -419,10 +419,9 @@ Public Class Form1
         AxMSComm1.Settings = ParametryPortu
         'kompatibilita s browserem activex
         On Error GoTo err_rs
-        ' The error handler covers only PortOpen. After On Error GoTo 0, an error in Output is
-        ' raised to the caller rather than shown in the RS232 message.
+        ' An error in Output closes the port, then shows the RS232 message.
         AxMSComm1.PortOpen = True
-        On Error GoTo 0
+        On Error GoTo err_tx
         'chr$ = 0 pro synchronizaci kopoduje
         For I = 1 To 4
             ' Four zero bytes, each followed by a pause, come before the command byte. The encoder
@@ -449,6 +448,8 @@ Public Class Form1
         AxMSComm1.PortOpen = False
         ProgressBar1.Visible = False
         Exit Sub
+err_tx:
+        AxMSComm1.PortOpen = False
 err_rs:
         MsgBox("Error RS232, try to use other port (Menu Port Setup)", MsgBoxStyle.Critical, "")
         ProgressBar1.Visible = False
@@ -467,7 +468,7 @@ err_rs:
         'kompatibilita s browserem activex
         On Error GoTo err_rs
         AxMSComm1.PortOpen = True
-        On Error GoTo 0
+        On Error GoTo err_tx
         'chr$ = 0 pro synchronizaci kopoduje
         For I = 1 To 4
             poradi = Chr(0)
@@ -483,6 +484,8 @@ err_rs:
         Next
         AxMSComm1.PortOpen = False
         Exit Sub
+err_tx:
+        AxMSComm1.PortOpen = False
 err_rs:
         MsgBox("Error RS232, try to use other port (Menu Port Setup)", MsgBoxStyle.Critical, "")
         On Error GoTo 0
@@ -507,7 +510,7 @@ err_rs:
         'kompatibilita s browserem activex
         On Error GoTo err_rs
         AxMSComm1.PortOpen = True
-        On Error GoTo 0
+        On Error GoTo err_tx
         'chr$ = 0 pro synchronizaci kopoduje
         For I = 1 To 4
             poradi = Chr(0)
@@ -525,6 +528,8 @@ err_rs:
         AxMSComm1.PortOpen = False
         ProgressBar1.Visible = False
         Exit Sub
+err_tx:
+        AxMSComm1.PortOpen = False
 err_rs:
         MsgBox("Error RS232, try to use other port (Menu Port Setup)", MsgBoxStyle.Critical, "")
         ProgressBar1.Visible = False
@@ -543,7 +548,7 @@ err_rs:
         'kompatibilita s browserem activex
         On Error GoTo err_rs
         AxMSComm1.PortOpen = True
-        On Error GoTo 0
+        On Error GoTo err_tx
         For I = 1 To 4
             komadoN2200 = Chr(0)
             AxMSComm1.Output = komadoN2200
@@ -555,6 +560,8 @@ err_rs:
         AxMSComm1.PortOpen = False
         stbRDS.Text = "RDS Data Status - IDDLE"
         Exit Sub
+err_tx:
+        AxMSComm1.PortOpen = False
 err_rs:
         MsgBox("Error RS 232, try to use other port (Menu Port Setup)", MsgBoxStyle.Exclamation, "")
 
@@ -568,7 +575,7 @@ err_rs:
         AxMSComm1.Settings = "4800,N,8,1"
         On Error GoTo err_rs
         AxMSComm1.PortOpen = True
-        On Error GoTo 0
+        On Error GoTo err_tx
         For I = 1 To 4
             komadoN2200 = Chr(0)
             AxMSComm1.Output = komadoN2200
@@ -580,6 +587,8 @@ err_rs:
         AxMSComm1.PortOpen = False
         stbRDS.Text = "RDS Data Status - IDDLE"
         Exit Sub
+err_tx:
+        AxMSComm1.PortOpen = False
 err_rs:
         MsgBox("Error RS 232, try to use other port (Menu Port Setup)", MsgBoxStyle.Exclamation, "")
     End Sub
@@ -682,6 +691,7 @@ err_rs:
         ' Any read error lands here and resets PortNo to 1. Fields already read before the error
         ' keep their loaded values.
         PortNo = 1
+        FileClose(M0)
     End Sub
 
     Private Sub cmdParaExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdParaExport.Click
@@ -1031,6 +1041,8 @@ err_rs:
         NapisRadek(28, txtTA0.Text, e, printfont2)
         NapisRadek(24, "Text TA1", e, printfont)
         NapisRadek(32, txtTA1.Text, e, printfont2)
+        printfont.Dispose()
+        printfont2.Dispose()
     End Sub
 
     Private Sub NapisRadek(ByVal count As Integer, ByVal Retezec As String, ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal printfont As System.Drawing.Font)

@@ -27,7 +27,11 @@ Public Class AxMSComm
                 If p.ExitCode <> 0 Then Throw New IOException(p.StandardError.ReadToEnd())
                 port = New FileStream(name, FileMode.Open, FileAccess.Write)
             ElseIf Not port Is Nothing Then
-                port.Close()
+                'closing releases the port even when bytes that Output failed to send are still pending
+                Try
+                    port.Close()
+                Catch ex As IOException
+                End Try
                 port = Nothing
             End If
         End Set
