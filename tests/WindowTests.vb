@@ -106,6 +106,7 @@ Public Class WindowTests
             AddHandler f.PrintDocument1.PrintPage, Sub() pages += 1
             Answering(Sub() f.cmdPrintPreview.PerformClick(), Sub(d)
                                                                   preview = CType(d, PrintPreviewDialog)
+                                                                  preview.PrintPreviewControl.Refresh()
                                                                   d.Close()
                                                               End Sub)
             Assert.Same(f.PrintDocument1, preview.Document)
