@@ -30,7 +30,7 @@ Public Class Form1
     Private Function PocitejBlok(ByVal Message As Long, ByVal OffsetWord As Long) As Long
 
         Dim I As Byte
-        Dim Y As Long, W As Long
+        Dim Y As Long
         Dim BitCode As Long
         BitCode = 0 'init.
         For I = 0 To 15
@@ -43,39 +43,37 @@ Public Class Form1
         BitCode = BitCode Xor OffsetWord 'add offset word
         ' Multiplying by 1024 shifts the message left 10 bits. The largest block is 65535*1024 +
         ' 1023 = 67108863, which still fits a Long.
-        W = (CLng(Message * 1024.0) Or BitCode) 'put the message to the block 
-        PocitejBlok = W
+        PocitejBlok = CLng(Message * 1024.0) Or BitCode 'put the message to the block
     End Function
 
     ''' <summary>
     ''' Stores the four blocks of one group in row N of PoleGrup, using the offset word for each
-    ''' position. It returns Nothing, so callers' CByte of it is 0.
+    ''' position.
     ''' </summary>
-    Private Function GenerujGrupu(ByVal BlokA As Long, ByVal BlokB As Long, ByVal BlokC As Long, ByVal BlokD As Long, ByVal N As Byte)
+    Private Sub GenerujGrupu(ByVal BlokA As Long, ByVal BlokB As Long, ByVal BlokC As Long, ByVal BlokD As Long, ByVal N As Byte)
         PoleGrup(N, 1) = PocitejBlok(BlokA, CLng(A))
         PoleGrup(N, 2) = PocitejBlok(BlokB, CLng(B))
         PoleGrup(N, 3) = PocitejBlok(BlokC, CLng(C))
         PoleGrup(N, 4) = PocitejBlok(BlokD, CLng(D))
-    End Function
+    End Sub
 
-    Private Function GenerujGrupuTXT(ByVal BlokA As Long, ByVal BlokB As Long, ByVal BlokC As Long, ByVal BlokD As Long, ByVal N As Byte)
+    Private Sub GenerujGrupuTXT(ByVal BlokA As Long, ByVal BlokB As Long, ByVal BlokC As Long, ByVal BlokD As Long, ByVal N As Byte)
         PoleGrupTXT(N, 1) = PocitejBlok(BlokA, CLng(A))
         PoleGrupTXT(N, 2) = PocitejBlok(BlokB, CLng(B))
         PoleGrupTXT(N, 3) = PocitejBlok(BlokC, CLng(C))
         PoleGrupTXT(N, 4) = PocitejBlok(BlokD, CLng(D))
-    End Function
+    End Sub
 
-    Private Function GenerujGrupuTime(ByVal BlokA As Long, ByVal BlokB As Long, ByVal BlokC As Long, ByVal BlokD As Long, ByVal N As Byte)
+    Private Sub GenerujGrupuTime(ByVal BlokA As Long, ByVal BlokB As Long, ByVal BlokC As Long, ByVal BlokD As Long, ByVal N As Byte)
         PoleGrupTime(N, 1) = PocitejBlok(BlokA, CLng(A))
         PoleGrupTime(N, 2) = PocitejBlok(BlokB, CLng(B))
         PoleGrupTime(N, 3) = PocitejBlok(BlokC, CLng(C))
         PoleGrupTime(N, 4) = PocitejBlok(BlokD, CLng(D))
-    End Function
+    End Sub
 
     'generuj 8 groups where is RS PS code
     Private Sub VyplnPoleGrup()
         Dim BlokA As Long, BlokB As Long, BlokC As Long, BlokD As Long
-        Dim BitNo As Byte, greekey As Byte
 
         ' Counts every filled box, not only the leading ones. The encoding below reads txtAF1
         ' upward, so the filled boxes are expected to be AF1..AFn with no gaps.
@@ -101,7 +99,7 @@ Public Class Form1
         ' Two characters per block D, the first in the high byte. For example, "AB" gives 65*256 +
         ' 66 = 16706.
         BlokD = CLng(Asc(Mid$(txtPscode.Text, 1, 1)) * 256 + Asc(Mid$(txtPscode.Text, 2, 1)))
-        greekey = CByte(GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 1))
+        GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 1)
         'group 0A
         BlokB = BlokB + 1
         ' Each following group adds 1 to block B, so bits 0-1 count segments 0 to 3. Only the
@@ -114,7 +112,7 @@ Public Class Form1
             BlokC = CLng((Val(txtAF2.Text) - 87.5) * 10 * 256 + IIf(pocetAF = 2, 205, (Val(txtAF3.Text) - 87.5) * 10))
         End If
         BlokD = CLng(Asc(Mid$(txtPscode.Text, 3, 1)) * 256 + Asc(Mid$(txtPscode.Text, 4, 1)))
-        greekey = CByte(GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 2))
+        GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 2)
         ' group 0A
         BlokB = BlokB + 1
         If pocetAF > 3 Then
@@ -124,7 +122,7 @@ Public Class Form1
             BlokC = CInt(52685) 'DO /not use AF
         End If
         BlokD = CLng(Asc(Mid$(txtPscode.Text, 5, 1)) * 256 + Asc(Mid$(txtPscode.Text, 6, 1)))
-        greekey = CByte(GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 3))
+        GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 3)
         ' group 0A
         BlokB = CLng(BlokB + 1 + (Val(txtDI.Text) * 4))
         If pocetAF > 5 Then
@@ -133,7 +131,7 @@ Public Class Form1
             BlokC = CInt(52685)
         End If
         BlokD = CLng(Asc(Mid$(txtPscode.Text, 7, 1)) * 256 + Asc(Mid$(txtPscode.Text, 8, 1)))
-        greekey = CByte(GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 4))
+        GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 4)
 
         ' group 0B
         txtPS2.Text = txtPS2.Text & Space(8 - Len(txtPS2.Text))
@@ -143,14 +141,14 @@ Public Class Form1
         'AF1 AF2
         BlokC = CLng(IIf(pocetAF = 0, 57549, (224 + pocetAF) * 256 + (Val(txtAF1.Text) - 87.5) * 10))
         BlokD = CLng(Asc(Mid$(txtPS2.Text, 1, 1)) * 256 + Asc(Mid$(txtPS2.Text, 2, 1)))
-        greekey = CByte(GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 5))
+        GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 5)
         'group 0A
         BlokB = BlokB + 1
         If pocetAF > 1 Then
             BlokC = CLng((Val(txtAF2.Text) - 87.5) * 10 * 256 + IIf(pocetAF = 2, 205, (Val(txtAF3.Text) - 87.5) * 10))
         End If
         BlokD = CLng(Asc(Mid$(txtPS2.Text, 3, 1)) * 256 + Asc(Mid$(txtPS2.Text, 4, 1)))
-        greekey = CByte(GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 6))
+        GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 6)
         ' group 0A
         BlokB = BlokB + 1
         If pocetAF > 3 Then
@@ -159,7 +157,7 @@ Public Class Form1
             BlokC = CInt(52685) 'DO /not use AF
         End If
         BlokD = CLng(Asc(Mid$(txtPS2.Text, 5, 1)) * 256 + Asc(Mid$(txtPS2.Text, 6, 1)))
-        greekey = CByte(GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 7))
+        GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 7)
         ' group 0A
         BlokB = CLng(BlokB + 1 + (Val(txtDI.Text) * 4))
         If pocetAF > 5 Then
@@ -168,13 +166,13 @@ Public Class Form1
             BlokC = CInt(52685)
         End If
         BlokD = CLng(Asc(Mid$(txtPS2.Text, 7, 1)) * 256 + Asc(Mid$(txtPS2.Text, 8, 1)))
-        greekey = CByte(GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 8))
+        GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 8)
     End Sub
 
     'generuj 32 groups with radiotext
     Private Sub VyplnPoleGrupTXT()
         Dim BlokA As Long, BlokB As Long, BlokC As Long, BlokD As Long
-        Dim greekey As Byte, N As Byte
+        Dim N As Byte
 
         'Generate TEXT
         Me.txtTA0.Text = txtTA0.Text & Space(64 - Len(txtTA0.Text))
@@ -191,7 +189,7 @@ Public Class Form1
             BlokB = CLng(N + (Val(txtPTY.Text) * 32) + (Val(txtTP.Text) * 1024) + 8192) 'TEXT A
             BlokC = CLng(Asc(Mid(txtTA0.Text, 4 * N + 1, 1)) * 256 + Asc(Mid(txtTA0.Text, 4 * N + 2, 1)))
             BlokD = CLng(Asc(Mid(txtTA0.Text, 4 * N + 3, 1)) * 256 + Asc(Mid(txtTA0.Text, 4 * N + 4, 1)))
-            greekey = CByte(GenerujGrupuTXT(BlokA, BlokB, BlokC, BlokD, N + 1))
+            GenerujGrupuTXT(BlokA, BlokB, BlokC, BlokD, N + 1)
         Next N
 
         ' SECOND GROUP 2A for TA1 TEXT
@@ -201,7 +199,7 @@ Public Class Form1
             BlokC = CLng(Asc(Mid(txtTA1.Text, 4 * N + 1, 1)) * 256 + Asc(Mid(txtTA1.Text, 4 * N + 2, 1)))
             BlokD = CLng(Asc(Mid(txtTA1.Text, 4 * N + 3, 1)) * 256 + Asc(Mid(txtTA1.Text, 4 * N + 4, 1)))
             ' TA1 occupies slots 17-32 so GenerujRDSTXTData can pair slot N with slot N+16.
-            greekey = CByte(GenerujGrupuTXT(BlokA, BlokB, BlokC, BlokD, N + 1 + 16))
+            GenerujGrupuTXT(BlokA, BlokB, BlokC, BlokD, N + 1 + 16)
         Next N
         ' Removes the padding so the boxes show and save the text as typed.
         txtTA0.Text = RTrim(txtTA0.Text)
@@ -216,7 +214,6 @@ Public Class Form1
         Dim BlokA As Long, BlokB As Long, BlokC As Long, BlokD As Long
         Dim D1, D2, D3 As Byte
         Dim Rok As Integer
-        Dim greekey As Byte
         Dim MJD As Long, L As Byte
         Dim datum As Date
         datum = Now
@@ -241,10 +238,8 @@ Public Class Form1
         BlokC = CLng(CInt(D3 And 16) / 16 + (MJD And 32767) * 2)
         ' Hour bits 0-3 go to bits 12-15 and minutes to bits 6-11. Bits 0-5 stay 0.
         BlokD = CLng(L * 64 + (D3 And 15) * 4096)
-        ' The generator functions have no return value, so D1 only receives 0. The month in D1 is
-        ' not needed any more.
-        D1 = CByte(GenerujGrupuTime(BlokA, BlokB, BlokC, BlokD, 1))
-        D1 = CByte(GenerujGrupuTime(BlokA, BlokB, BlokC, BlokD, 2))
+        GenerujGrupuTime(BlokA, BlokB, BlokC, BlokD, 1)
+        GenerujGrupuTime(BlokA, BlokB, BlokC, BlokD, 2)
     End Sub
 
     ''' <summary>
@@ -599,7 +594,6 @@ err_rs:
     ''' </summary>
     Public Sub UlozParametry()
         Dim M0 As Integer
-        Dim X As String
         M0 = FreeFile()
 
         FileOpen(M0, Application.StartupPath & "\PhobRDS.INI", OpenMode.Output)
@@ -626,7 +620,6 @@ err_rs:
 
     Public Sub UlozActual()
         Dim M0 As Integer
-        Dim X As String
         M0 = FreeFile()
         FileOpen(M0, "C:\EC2005Param.TXT", OpenMode.Output)
         WriteLine(M0, "Melrodex Audio EC 2005 RDS Encoder Parameters List")
