@@ -51,24 +51,24 @@ Public Class Form1
     ''' position.
     ''' </summary>
     Private Sub GenerujGrupu(ByVal BlokA As Long, ByVal BlokB As Long, ByVal BlokC As Long, ByVal BlokD As Long, ByVal N As Byte)
-        PoleGrup(N, 1) = PocitejBlok(BlokA, CLng(A))
-        PoleGrup(N, 2) = PocitejBlok(BlokB, CLng(B))
-        PoleGrup(N, 3) = PocitejBlok(BlokC, CLng(C))
-        PoleGrup(N, 4) = PocitejBlok(BlokD, CLng(D))
+        PoleGrup(N, 1) = PocitejBlok(BlokA, A)
+        PoleGrup(N, 2) = PocitejBlok(BlokB, B)
+        PoleGrup(N, 3) = PocitejBlok(BlokC, C)
+        PoleGrup(N, 4) = PocitejBlok(BlokD, D)
     End Sub
 
     Private Sub GenerujGrupuTXT(ByVal BlokA As Long, ByVal BlokB As Long, ByVal BlokC As Long, ByVal BlokD As Long, ByVal N As Byte)
-        PoleGrupTXT(N, 1) = PocitejBlok(BlokA, CLng(A))
-        PoleGrupTXT(N, 2) = PocitejBlok(BlokB, CLng(B))
-        PoleGrupTXT(N, 3) = PocitejBlok(BlokC, CLng(C))
-        PoleGrupTXT(N, 4) = PocitejBlok(BlokD, CLng(D))
+        PoleGrupTXT(N, 1) = PocitejBlok(BlokA, A)
+        PoleGrupTXT(N, 2) = PocitejBlok(BlokB, B)
+        PoleGrupTXT(N, 3) = PocitejBlok(BlokC, C)
+        PoleGrupTXT(N, 4) = PocitejBlok(BlokD, D)
     End Sub
 
     Private Sub GenerujGrupuTime(ByVal BlokA As Long, ByVal BlokB As Long, ByVal BlokC As Long, ByVal BlokD As Long, ByVal N As Byte)
-        PoleGrupTime(N, 1) = PocitejBlok(BlokA, CLng(A))
-        PoleGrupTime(N, 2) = PocitejBlok(BlokB, CLng(B))
-        PoleGrupTime(N, 3) = PocitejBlok(BlokC, CLng(C))
-        PoleGrupTime(N, 4) = PocitejBlok(BlokD, CLng(D))
+        PoleGrupTime(N, 1) = PocitejBlok(BlokA, A)
+        PoleGrupTime(N, 2) = PocitejBlok(BlokB, B)
+        PoleGrupTime(N, 3) = PocitejBlok(BlokC, C)
+        PoleGrupTime(N, 4) = PocitejBlok(BlokD, D)
     End Sub
 
     'generuj 8 groups where is RS PS code
@@ -119,7 +119,7 @@ Public Class Form1
             BlokC = CLng((Val(txtAF4.Text) - 87.5) * 10 * 256 + IIf(pocetAF = 4, 205, (Val(txtAF5.Text) - 87.5) * 10))
         Else
             ' 52685 = 205*256 + 205, so both bytes hold the same 205 used as the list filler.
-            BlokC = CInt(52685) 'DO /not use AF
+            BlokC = 52685 'DO /not use AF
         End If
         BlokD = CLng(Asc(Mid$(txtPscode.Text, 5, 1)) * 256 + Asc(Mid$(txtPscode.Text, 6, 1)))
         GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 3)
@@ -128,7 +128,7 @@ Public Class Form1
         If pocetAF > 5 Then
             BlokC = CLng((Val(txtAF6.Text) - 87.5) * 10 * 256 + IIf(pocetAF = 6, 205, (Val(txtAF7.Text) - 87.5) * 10))
         Else
-            BlokC = CInt(52685)
+            BlokC = 52685
         End If
         BlokD = CLng(Asc(Mid$(txtPscode.Text, 7, 1)) * 256 + Asc(Mid$(txtPscode.Text, 8, 1)))
         GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 4)
@@ -154,7 +154,7 @@ Public Class Form1
         If pocetAF > 3 Then
             BlokC = CLng((Val(txtAF4.Text) - 87.5) * 10 * 256 + IIf(pocetAF = 4, 205, (Val(txtAF5.Text) - 87.5) * 10))
         Else
-            BlokC = CInt(52685) 'DO /not use AF
+            BlokC = 52685 'DO /not use AF
         End If
         BlokD = CLng(Asc(Mid$(txtPS2.Text, 5, 1)) * 256 + Asc(Mid$(txtPS2.Text, 6, 1)))
         GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 7)
@@ -163,7 +163,7 @@ Public Class Form1
         If pocetAF > 5 Then
             BlokC = CLng((Val(txtAF6.Text) - 87.5) * 10 * 256 + IIf(pocetAF = 6, 205, (Val(txtAF7.Text) - 87.5) * 10))
         Else
-            BlokC = CInt(52685)
+            BlokC = 52685
         End If
         BlokD = CLng(Asc(Mid$(txtPS2.Text, 7, 1)) * 256 + Asc(Mid$(txtPS2.Text, 8, 1)))
         GenerujGrupu(BlokA, BlokB, BlokC, BlokD, 8)
@@ -376,7 +376,7 @@ Public Class Form1
     End Sub
 
     Private Sub Timer1_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer1.Tick
-        stbTIME.Text = CStr(CDate(Now)) & "  "
+        stbTIME.Text = CStr(Now) & "  "
     End Sub
 
     Private Sub toolBar_ButtonClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolBarButtonClickEventArgs) Handles toolBar.ButtonClick
@@ -410,7 +410,7 @@ Public Class Form1
         GenerujRDSTXTData()
         ' Only this path uses PortNo and ParametryPortu. The other send routines open port 1 at
         ' 4800,N,8,1.
-        AxMSComm1.CommPort = CShort(PortNo)
+        AxMSComm1.CommPort = PortNo
         AxMSComm1.Settings = ParametryPortu
         'kompatibilita s browserem activex
         On Error GoTo err_rs
@@ -728,7 +728,7 @@ err_rs:
         validcharacters = "0123456789ABCDEF"
         ' Requires exactly 4 hex digits. CompareMethod.Text also accepts lowercase a-f, which
         ' Val("&H" ...) reads the same way.
-        OK = CBool(CInt(Len(txtPICode.Text)) = 4)
+        OK = Len(txtPICode.Text) = 4
         For N = 1 To 4
             OK = CBool(OK And InStr(1, validcharacters, Mid(Me.txtPICode.Text, N, 1), CompareMethod.Text))
         Next
@@ -973,31 +973,31 @@ err_rs:
 
         'tabulka rozptylu matice prepocet pri linearni kodaci
         'k1
-        k(0) = CLng(&H1B9)
+        k(0) = &H1B9
         ' PocitejBlok XORs k(I) in for message bit I. Every entry is below &H400, so checkwords
         ' stay within bits 0-9. The table must be filled before any group is built.
-        k(1) = CLng(&H372)
-        k(2) = CLng(&H35D)
-        k(3) = CLng(&H303)
-        k(4) = CLng(&H3BF)
-        k(5) = CLng(&H2C7)
-        k(6) = CLng(&H37)
-        k(7) = CLng(&H6E)
-        k(8) = CLng(&HDC)
-        k(9) = CLng(&H1B8)
-        k(10) = CLng(&H370)
-        k(11) = CLng(&H359)
-        k(12) = CLng(&H30B)
-        k(13) = CLng(&H3AF)
-        k(14) = CLng(&H2E7)
-        k(15) = CLng(&H77)
+        k(1) = &H372
+        k(2) = &H35D
+        k(3) = &H303
+        k(4) = &H3BF
+        k(5) = &H2C7
+        k(6) = &H37
+        k(7) = &H6E
+        k(8) = &HDC
+        k(9) = &H1B8
+        k(10) = &H370
+        k(11) = &H359
+        k(12) = &H30B
+        k(13) = &H3AF
+        k(14) = &H2E7
+        k(15) = &H77
         ' predposlední dva radky offset word pro A,B,C a vaší kombinaci 
-        A = CLng(&HFC)
+        A = &HFC
         ' A to D are XORed onto the checkword for blocks 1-4 of every group. They are also below
         ' &H400.
-        B = CLng(&H198) 'ABCx stejne nazvy jako v matlabu
-        C = CLng(&H168)
-        D = CLng(&H1B4)
+        B = &H198 'ABCx stejne nazvy jako v matlabu
+        C = &H168
+        D = &H1B4
         ProgressBar1.Visible = False
     End Sub
 
@@ -1043,7 +1043,7 @@ err_rs:
         Dim posX As Single = 70
         ' The row number is multiplied by the height of the font passed in, so rows in different
         ' fonts are not on one grid.
-        posY += +count * printfont.GetHeight(e.Graphics)
+        posY += count * printfont.GetHeight(e.Graphics)
         e.Graphics.DrawString(Retezec, printfont, System.Drawing.Brushes.Black, posX, posY)
     End Sub
 
