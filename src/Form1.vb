@@ -212,32 +212,32 @@ Public Class Form1
     ''' </summary>
     Private Sub VyplnPoleGrupCasu()
         Dim BlokA As Long, BlokB As Long, BlokC As Long, BlokD As Long
-        Dim D1, D2, D3 As Byte
+        Dim Mesic, Den, Hodina As Byte
         Dim Rok As Integer
-        Dim MJD As Long, L As Byte
+        Dim MJD As Long, Minuta As Byte
         Dim datum As Date
         datum = Now
         BlokA = CLng(Val("&H" & txtPICode.Text)) And 65535 'LOAD PI CODE Value in Hexadecimal number
-        D1 = CByte(Month(datum))
-        D2 = CByte(DateAndTime.Day(datum))
+        Mesic = CByte(Month(datum))
+        Den = CByte(DateAndTime.Day(datum))
         Rok = Year(datum) - 1900
-        D3 = CByte(Hour(datum))
-        L = CByte(Minute(datum))
+        Hodina = CByte(Hour(datum))
+        Minuta = CByte(Minute(datum))
         ' This local k is the month correction. Inside this method it hides the k table that
         ' PocitejBlok uses.
         Dim k As Byte
-        If D1 = 1 Or D1 = 2 Then k = 1 Else k = 0
+        If Mesic = 1 Or Mesic = 2 Then k = 1 Else k = 0
         ' January and February count as months 13 and 14 of the previous year (k=1). For example,
-        ' D1=3, D2=1, Rok=100 gives 14956 + 1 + Int(100*365.25)=36525 + Int(4*30.6001)=122, which
+        ' Mesic=3, Den=1, Rok=100 gives 14956 + 1 + Int(100*365.25)=36525 + Int(4*30.6001)=122, which
         ' is 51604.
-        MJD = CLng(14956 + D2 + Int((Rok - k) * 365.25) + Int((D1 + 1 + k * 12) * 30.6001))
+        MJD = CLng(14956 + Den + Int((Rok - k) * 365.25) + Int((Mesic + 1 + k * 12) * 30.6001))
         ' MJD bits 15-16 (98304 = 3*32768) go to bits 0-1 of block B. 16384 = 4*4096 puts 4 in
         ' bits 12-15.
         BlokB = CLng(((MJD And 98304) / 32768) + (Val(txtPTY.Text) * 32) + (Val(txtTP.Text) * 1024) + 16384)
         ' Bit 0 carries hour bit 4. MJD bits 0-14 are shifted up one place to sit above it.
-        BlokC = CLng(CInt(D3 And 16) / 16 + (MJD And 32767) * 2)
+        BlokC = CLng((Hodina And 16) / 16 + (MJD And 32767) * 2)
         ' Hour bits 0-3 go to bits 12-15 and minutes to bits 6-11. Bits 0-5 stay 0.
-        BlokD = CLng(L * 64 + (D3 And 15) * 4096)
+        BlokD = CLng(Minuta * 64 + (Hodina And 15) * 4096)
         GenerujGrupuTime(BlokA, BlokB, BlokC, BlokD, 1)
         GenerujGrupuTime(BlokA, BlokB, BlokC, BlokD, 2)
     End Sub
@@ -1038,12 +1038,12 @@ err_rs:
         printfont2.Dispose()
     End Sub
 
-    Private Sub NapisRadek(ByVal count As Integer, ByVal Retezec As String, ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal printfont As System.Drawing.Font)
+    Private Sub NapisRadek(ByVal Radek As Integer, ByVal Retezec As String, ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal printfont As System.Drawing.Font)
         Dim posY As Single = 50
         Dim posX As Single = 70
         ' The row number is multiplied by the height of the font passed in, so rows in different
         ' fonts are not on one grid.
-        posY += count * printfont.GetHeight(e.Graphics)
+        posY += Radek * printfont.GetHeight(e.Graphics)
         e.Graphics.DrawString(Retezec, printfont, System.Drawing.Brushes.Black, posX, posY)
     End Sub
 
